@@ -1,0 +1,3 @@
+Public Class browser
+
+End Class

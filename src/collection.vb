@@ -1,0 +1,3 @@
+Public Class collection
+
+End Class

@@ -1,0 +1,3 @@
+Public Class download
+
+End Class
