@@ -8,6 +8,21 @@ Public Class Form1
         AddHandler Me.Load, AddressOf Form1_Load
     End Sub
 
+    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+        readsource()
+        TreeView1.ExpandAll()
+        getad()
+        Try
+            Dim axweb As SHDocVw.WebBrowser = WebBrowser1.ActiveXInstance
+            AddHandler axweb.NewWindow2, AddressOf newwindow2
+            AddHandler axweb.WindowClosing, AddressOf windowclosing
+            AddHandler axweb.StatusTextChange, AddressOf statuestextchange
+            AddHandler axweb.DownloadBegin, AddressOf DownloadBegin
+            AddHandler axweb.DownloadComplete, AddressOf DownloadComplete
+        Catch
+        End Try
+    End Sub
+
     Private Sub ToolStripButton2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click
         browser.Show()
     End Sub
@@ -315,8 +330,6 @@ Public Class Form1
         StatusLabel1.Text = WebBrowser1.StatusText
 
         ProgressBar1.Visible = False
-        Dim axweb As SHDocVw.WebBrowser
-        axweb = WebBrowser1.ActiveXInstance
         AddHandler WebBrowser1.Document.MouseDown, AddressOf WebBrowser_mousedown
     End Sub
     '鼠标事件
