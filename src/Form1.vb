@@ -374,7 +374,7 @@ Public Class Form1
 
 
         If Me.ListView1.Items.Count > 0 Then
-            readrss(Me.TreeView1.SelectedNode.Tag)
+            readrss(Me.TreeView1.SelectedNode.ToolTipText)
             TreeView1.SelectedNode = TreeView1.Nodes.Item(0)
         End If
     End Sub
@@ -716,7 +716,7 @@ Public Class Form1
  
     Private Sub 刷新ToolStripMenuItem_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles 刷新ToolStripMenuItem.MouseDown
         If Me.ListView1.Items.Count > 0 Then
-            readrss(Me.TreeView1.SelectedNode.Tag)
+            readrss(Me.TreeView1.SelectedNode.ToolTipText)
             TreeView1.SelectedNode = TreeView1.Nodes.Item(0)
         End If
     End Sub
