@@ -61,6 +61,9 @@ Namespace Mono.WebKit
             Select Case c.MethodName
                 Case "Load"
                     host = Control.FromHandle(CType(a(0), IntPtr))
+                    ' Nothing native to shut down: the control's finalizer would only call Shutdown,
+                    ' which Mono can no longer send through the proxy while the process ends.
+                    GC.SuppressFinalize(host)
                     r = True
                 Case "get_Initialized"
                     r = True
@@ -144,7 +147,11 @@ Namespace Mono.WebKit
                         End Using
                     Catch
                     End Try
-                    host.BeginInvoke(New MethodInvoker(Sub() Finish(n, target, text, at)))
+                    Try
+                        host.BeginInvoke(New MethodInvoker(Sub() Finish(n, target, text, at)))
+                    Catch ex As InvalidOperationException
+                        ' The control is gone: the load is dropped with it.
+                    End Try
                 End Sub)
         End Sub
 
@@ -166,8 +173,8 @@ Namespace Mono.WebKit
             SetStatus(url)
             Raise("LoadFinished", New LoadFinishedEventArgs(url))
             ' Mono's control never raises these itself.
-            If couldBack <> index > 0 Then HostEvent("OnCanGoBackChanged")
-            If couldForward <> index < history.Count - 1 Then HostEvent("OnCanGoForwardChanged")
+            If couldBack <> (index > 0) Then HostEvent("OnCanGoBackChanged")
+            If couldForward <> (index < history.Count - 1) Then HostEvent("OnCanGoForwardChanged")
         End Sub
 
         Private Sub SetStatus(ByVal text As String)
