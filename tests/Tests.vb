@@ -112,6 +112,11 @@ Module Tests
         t.GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.DeclaredOnly).Invoke(target, New Object() {e})
     End Sub
 
+    ' The context menu's items act on mouse-down.
+    Private Sub Press(ByVal item As ToolStripItem)
+        Fire(item, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+    End Sub
+
     Private Function Start() As Form1
         Dim f = mitaria.My.MyProject.Forms.Form1
         f.Show()
@@ -203,8 +208,13 @@ Module Tests
     Private Sub ReadBadFeed()
         Dim f = Start()
         File.WriteAllText(feedA, "<rss><channel>")
-        Dim seen = Dialogs(Sub() ClickNode(f, f.TreeView1.Nodes(0).Nodes(0)), Reply(DialogResult.OK))
-        Check(seen(0).StartsWith("出错了!|不好意思"), "the error message")
+        Dim notice = False
+        Dim seen = Dialogs(Sub() ClickNode(f, f.TreeView1.Nodes(0).Nodes(0)),
+            Answer("MessageBoxForm", Sub(d)
+                                         notice = Application.OpenForms.OfType(Of download)().Any(Function(x) x.Visible)
+                                         d.DialogResult = DialogResult.OK
+                                     End Sub))
+        Check(seen(0).StartsWith("出错了!|不好意思") AndAlso notice, "the error message over the loading notice")
         Check(f.Enabled AndAlso Not Application.OpenForms.OfType(Of download)().Any() AndAlso f.ListView1.Items.Count = 0, "the window enabled again")
     End Sub
 
@@ -275,22 +285,22 @@ Module Tests
     Private Sub Delete()
         Dim f = Start()
         f.TreeView1.SelectedNode = f.TreeView1.Nodes(0).Nodes(0)
-        Dialogs(Sub() Fire(f.delItem, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)), Reply(DialogResult.No))
+        Dialogs(Sub() Press(f.delItem), Reply(DialogResult.No))
         Check(Doc().SelectNodes("//source").Count = 1, "nothing deleted on No")
-        Dialogs(Sub() Fire(f.delItem, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)), Reply(DialogResult.Yes))
+        Dialogs(Sub() Press(f.delItem), Reply(DialogResult.Yes))
         Check(Doc().SelectNodes("//source").Count = 0 AndAlso f.TreeView1.Nodes(0).Nodes.Count = 0, "the channel deleted")
         f.TreeView1.SelectedNode = f.TreeView1.Nodes(1)
-        Dialogs(Sub() Fire(f.delItem, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)), Reply(DialogResult.Yes))
+        Dialogs(Sub() Press(f.delItem), Reply(DialogResult.Yes))
         Check(Doc().SelectNodes("/dhrss/team").Count = 1 AndAlso f.TreeView1.Nodes.Count = 1, "the group deleted")
     End Sub
 
     Private Sub Rename()
         Dim f = Start()
         f.TreeView1.SelectedNode = f.TreeView1.Nodes(0).Nodes(0)
-        Dialogs(Sub() Fire(f.renameItem, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)), Input("新名字"))
+        Dialogs(Sub() Press(f.renameItem), Input("新名字"))
         Check(Doc().SelectSingleNode("//source/name").InnerText = "新名字" AndAlso f.TreeView1.Nodes(0).Nodes(0).Text = "新名字", "the channel renamed")
         f.TreeView1.SelectedNode = f.TreeView1.Nodes(1)
-        Dialogs(Sub() Fire(f.renameItem, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)), Input("新组"))
+        Dialogs(Sub() Press(f.renameItem), Input("新组"))
         Check(Doc().SelectSingleNode("/dhrss/team[@tid='002']/title").InnerText = "新组" AndAlso f.TreeView1.Nodes(1).Text = "新组", "the group renamed")
     End Sub
 
@@ -303,7 +313,7 @@ Module Tests
         Check(f.ListView1.Items.Count = 3 AndAlso f.ListView1.Items(2).Text = "三", "the toolbar refresh reads the feed again")
         Feed(feedA, "测试频道", "唯一")
         f.TreeView1.SelectedNode = channel
-        Fire(f.刷新ToolStripMenuItem, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+        Press(f.刷新ToolStripMenuItem)
         Check(f.ListView1.Items.Count = 1 AndAlso f.ListView1.Items(0).Text = "唯一", "the context menu refresh reads it again")
     End Sub
 
