@@ -106,10 +106,12 @@ Module Tests
     ' Calls a control's protected On... method, as the user's mouse or keyboard would.
     Private Sub Fire(ByVal target As Object, ByVal method As String, ByVal e As EventArgs)
         Dim t = target.GetType()
-        Do Until t.GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.DeclaredOnly) IsNot Nothing
+        Dim m As MethodInfo = Nothing
+        Do While m Is Nothing
+            m = t.GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.DeclaredOnly)
             t = t.BaseType
         Loop
-        t.GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.DeclaredOnly).Invoke(target, New Object() {e})
+        m.Invoke(target, New Object() {e})
     End Sub
 
     ' The context menu's items act on mouse-down.
@@ -124,9 +126,9 @@ Module Tests
         Return f
     End Function
 
-    Private Sub ClickNode(ByVal f As Form1, ByVal node As TreeNode, Optional ByVal button As MouseButtons = MouseButtons.Left)
+    Private Sub ClickNode(ByVal f As Form1, ByVal node As TreeNode)
         Dim r = node.Bounds
-        Fire(f.TreeView1, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(node, button, 1, r.X + 2, r.Y + r.Height \ 2))
+        Fire(f.TreeView1, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(node, MouseButtons.Left, 1, r.X + 2, r.Y + r.Height \ 2))
         Pump(Function() f.WebBrowser1.Document IsNot Nothing)
     End Sub
 
