@@ -195,19 +195,19 @@ Public Class Form1
 
         Application.DoEvents()
         nodelist = xmldoc.SelectNodes("/rss/channel")
-        If isdownload = False Then
+        If isdownload = False AndAlso nodelist.Count > 0 Then
             Me.WebBrowser1.Document.Write("<h2 align=center>" & System.Net.WebUtility.HtmlEncode(nodelist(0)("title").InnerText) & "</h2>")
         End If
         nodelist = xmldoc.SelectNodes("/rss/channel/item")
 
 
         For i = 0 To nodelist.Count - 1
-            Dim title As String = nodelist(i)("title").InnerText
-            Dim pubdate As String = nodelist(i)("pubDate").InnerText
-            Dim llink As String = nodelist(i)("link").InnerText
+            Dim title As String = If(nodelist(i)("title")?.InnerText, "")
+            Dim pubdate As String = If(nodelist(i)("pubDate")?.InnerText, "")
+            Dim llink As String = If(nodelist(i)("link")?.InnerText, "")
 
-            description = nodelist(i)("description").InnerText
-            link = nodelist(i)("link").InnerText
+            description = If(nodelist(i)("description")?.InnerText, "")
+            link = llink
             If pubdate.Contains("+") Then
                 pubdate = pubdate.Remove(pubdate.LastIndexOf("+"))
             End If
@@ -251,7 +251,7 @@ Public Class Form1
             If isdownload = False Then
                 Me.WebBrowser1.Document.Write("<h3><a href=""" + System.Net.WebUtility.HtmlEncode(link) + """ target=_blank>" + System.Net.WebUtility.HtmlEncode(title) + "</a></h3>")
                 Me.WebBrowser1.Document.Write("<p>" + System.Net.WebUtility.HtmlEncode(datexml) + "</p>")
-                Me.WebBrowser1.Document.Write("<p>" + description + "</p>")
+                Me.WebBrowser1.Document.Write("<p>" + System.Net.WebUtility.HtmlEncode(description) + "</p>")
                 Me.WebBrowser1.Document.Write("<hr>")
             End If
             

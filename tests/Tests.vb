@@ -41,6 +41,7 @@ Module Tests
         Run("job 2: reading a channel fills the list and the summary page", AddressOf ReadChannel)
         Run("job 2: a feed that can't be read gives the error message", AddressOf ReadBadFeed)
         Run("job 2: a feed with an xml-stylesheet opens in the pane", AddressOf ReadStyledFeed)
+        Run("job 2: an item without date, link or summary, and a feed that isn't RSS", AddressOf ReadSparseFeed)
         Run("job 3: an article opens in the pane, or in a browser window on double-click", AddressOf OpenArticle)
         Run("job 4: subscribing refuses empty fields and saves with the next sid", AddressOf Subscribe)
         Run("job 5: a new group is saved with the next tid", AddressOf AddGroup)
@@ -86,7 +87,7 @@ Module Tests
             "<rss version=""2.0""><channel><title>" & title & "</title>"
         For i = 0 To items.Length - 1
             x &= "<item><title>" & items(i) & "</title><link>" & New Uri(Path.Combine(feeds, "p" & (i + 1) & ".html")).AbsoluteUri &
-                "</link><description>摘要" & i & "</description><pubDate>" & If(i = 0, "Tue, 15 Dec 2026 08:30:00 +0800", "不是日期") & "</pubDate></item>"
+                "</link><description>&lt;b&gt;摘要" & i & "&lt;/b&gt;</description><pubDate>" & If(i = 0, "Tue, 15 Dec 2026 08:30:00 +0800", "不是日期") & "</pubDate></item>"
         Next
         IO.File.WriteAllText(file, x & "</channel></rss>")
     End Sub
@@ -203,7 +204,7 @@ Module Tests
         Check(first.Text = "第一条新闻" AndAlso first.SubItems(1).Text = "2026年12月15日星期二08:30:00" AndAlso first.SubItems(2).Text = page1, "title, date and link")
         Check(f.ListView1.Items(1).SubItems(1).Text = "不是日期", "an unreadable date kept as it is")
         Dim body = Net.WebUtility.HtmlDecode(f.WebBrowser1.Document.Body.InnerHtml)
-        Check(body.Contains("<h2 align=center>测试频道</h2>") AndAlso body.Contains("第二条新闻") AndAlso body.Contains("摘要1"), "the summary page")
+        Check(body.Contains("<h2 align=center>测试频道</h2>") AndAlso body.Contains("第二条新闻") AndAlso body.Contains("<b>摘要1</b>") AndAlso Not f.WebBrowser1.Document.Body.InnerHtml.Contains("<b>"), "the summary page, its markup shown as text")
         Check(f.Enabled AndAlso Not Application.OpenForms.OfType(Of download)().Any(), "the window enabled and the notice gone")
     End Sub
 
@@ -227,6 +228,16 @@ Module Tests
         Pump(Function() f.WebBrowser1.Url.AbsoluteUri = New Uri(feedA).AbsoluteUri)
         Check(f.WebBrowser1.Url.AbsoluteUri = New Uri(feedA).AbsoluteUri AndAlso f.ListView1.Items.Count = 1, "the feed itself in the pane")
         Check(f.WebBrowser1.Document.Body.InnerHtml.Contains("样式频道") AndAlso Not f.WebBrowser1.Document.Body.InnerHtml.Contains("<h2"), "no summary page")
+    End Sub
+
+    Private Sub ReadSparseFeed()
+        File.WriteAllText(feedA, "<rss><channel><title>稀疏</title><item><title>无日期</title></item></channel></rss>")
+        Dim f = Start()
+        ClickNode(f, f.TreeView1.Nodes(0).Nodes(0))
+        Check(f.ListView1.Items.Count = 1 AndAlso f.ListView1.Items(0).SubItems(1).Text = "", "the item listed without a date")
+        File.WriteAllText(feedA, "<feed><title>Atom</title></feed>")
+        ClickNode(f, f.TreeView1.Nodes(0).Nodes(0))
+        Check(f.Enabled AndAlso Not Application.OpenForms.OfType(Of download)().Any() AndAlso f.ListView1.Items.Count = 0, "the window usable again")
     End Sub
 
     Private Sub OpenArticle()
