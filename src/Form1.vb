@@ -679,7 +679,7 @@ Public Class Form1
             xmlnodelist = xmldoc.SelectNodes("/dhrss/team")
             For i = 0 To xmlnodelist.Count - 1
                 If xmlnodelist(i).Attributes("tid").Value = treenode1.Tag Then
-                    xmlnodelist(i).FirstChild.InnerXml = label1
+                    xmlnodelist(i).FirstChild.InnerText = label1
                 End If
             Next
         Else
@@ -691,7 +691,7 @@ Public Class Form1
                     listnode = xmlnodelist(i).SelectNodes("source")
                     For ii = 0 To listnode.Count - 1
                         If listnode(ii).Attributes("sid").Value = treenode1.Tag Then
-                            listnode(ii).FirstChild.InnerXml = label1
+                            listnode(ii).FirstChild.InnerText = label1
 
                         End If
                     Next

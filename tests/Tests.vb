@@ -310,11 +310,11 @@ Module Tests
     Private Sub Rename()
         Dim f = Start()
         f.TreeView1.SelectedNode = f.TreeView1.Nodes(0).Nodes(0)
-        Dialogs(Sub() Press(f.renameItem), Input("新名字"))
-        Check(Doc().SelectSingleNode("//source/name").InnerText = "新名字" AndAlso f.TreeView1.Nodes(0).Nodes(0).Text = "新名字", "the channel renamed")
+        Dialogs(Sub() Press(f.renameItem), Input("新&名字"))
+        Check(Doc().SelectSingleNode("//source/name").InnerText = "新&名字" AndAlso f.TreeView1.Nodes(0).Nodes(0).Text = "新&名字", "the channel renamed")
         f.TreeView1.SelectedNode = f.TreeView1.Nodes(1)
-        Dialogs(Sub() Press(f.renameItem), Input("新组"))
-        Check(Doc().SelectSingleNode("/dhrss/team[@tid='002']/title").InnerText = "新组" AndAlso f.TreeView1.Nodes(1).Text = "新组", "the group renamed")
+        Dialogs(Sub() Press(f.renameItem), Input("<新组>"))
+        Check(Doc().SelectSingleNode("/dhrss/team[@tid='002']/title").InnerText = "<新组>" AndAlso f.TreeView1.Nodes(1).Text = "<新组>", "the group renamed")
     End Sub
 
     Private Sub Refresh()
