@@ -280,7 +280,7 @@ Public Class Form1
         TreeView1.Nodes.Clear()
         readsource()
         TreeView1.ExpandAll()
-        TreeView1.SelectedNode = TreeView1.Nodes.Item(0)
+        If TreeView1.Nodes.Count > 0 Then TreeView1.SelectedNode = TreeView1.Nodes.Item(0)
 
     End Sub
     Private Sub ToolStripButton10_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton10.Click
@@ -483,10 +483,11 @@ Public Class Form1
             Dim xmlnodelist As XmlNodeList
             xmlnodelist = xmldoc.SelectNodes("/dhrss")
             Dim nodecount As Integer = xmlnodelist.Count
-            Dim ffttid As String = xmlnodelist(xmlnodelist.Count - 1).LastChild.Attributes("tid").Value
+            Dim ffttid As String = "000"
+            If xmlnodelist(xmlnodelist.Count - 1).HasChildNodes Then ffttid = xmlnodelist(xmlnodelist.Count - 1).LastChild.Attributes("tid").Value
             Dim s = ffttid.TrimStart("0"c)
 
-            Dim tid1 As Integer = CType(s, Integer)
+            Dim tid1 As Integer = Val(s)
 
             Dim tid2 As String
             If (tid1 + 1).ToString.Length >= 3 Then
@@ -561,7 +562,7 @@ Public Class Form1
             readsource()
             TreeView1.ExpandAll()
             ListView1.Items.Clear()
-            TreeView1.SelectedNode = TreeView1.Nodes.Item(0)
+            If TreeView1.Nodes.Count > 0 Then TreeView1.SelectedNode = TreeView1.Nodes.Item(0)
         End If
     End Sub
 

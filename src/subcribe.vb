@@ -143,8 +143,8 @@ Public Class subcribe
             teamname = nodes(i)("title").InnerText
             ComboBox1.Items.Add(teamname)
         Next
-        ' source.xml must hold at least one team, or Items(0) throws.
-        ComboBox1.Text = CType(ComboBox1.Items(0), String)
+        ' With no team in source.xml the box stays empty.
+        If ComboBox1.Items.Count > 0 Then ComboBox1.Text = CType(ComboBox1.Items(0), String)
         If Clipboard.ContainsText Then
             Dim url1 As String
             url1 = Clipboard.GetText()

@@ -10,6 +10,7 @@ Imports mitaria
 
 Module Tests
     Private passed, failed As Integer
+    Private uncaught As Exception
     Private ReadOnly source As String = Path.Combine(Application.StartupPath, "source.xml")
     Private ReadOnly feeds As String = Path.Combine(Path.GetTempPath(), "mitaria-tests")
     Private ReadOnly feedA As String = Path.Combine(feeds, "a.xml")
@@ -33,6 +34,8 @@ Module Tests
                     End If
                 Next
             End Sub
+        ' An exception that a handler throws inside a dialog's message loop is only reported, so it is kept for the test under way.
+        AddHandler Application.ThreadException, Sub(s, e) uncaught = e.Exception
         If args.Length > 0 Then
             ExitChoice()
             Return
@@ -68,7 +71,9 @@ Module Tests
         File.WriteAllText(source, "<dhrss><team tid=""001""><title>新闻</title><source sid=""001""><name>测试</name><url>" &
                           feedA & "</url></source></team><team tid=""002""><title>空组</title></team></dhrss>")
         Try
+            uncaught = Nothing
             test()
+            If uncaught IsNot Nothing Then Throw New Exception("an exception in an event handler", uncaught)
             passed += 1
             Console.WriteLine("PASS " & name)
         Catch ex As Exception
@@ -305,6 +310,12 @@ Module Tests
         f.TreeView1.SelectedNode = f.TreeView1.Nodes(1)
         Dialogs(Sub() Press(f.delItem), Reply(DialogResult.Yes))
         Check(Doc().SelectNodes("/dhrss/team").Count = 1 AndAlso f.TreeView1.Nodes.Count = 1, "the group deleted")
+        f.TreeView1.SelectedNode = f.TreeView1.Nodes(0)
+        Dialogs(Sub() Press(f.delItem), Reply(DialogResult.Yes))
+        Check(f.TreeView1.Nodes.Count = 0, "the last group deleted")
+        Dialogs(Sub() f.ToolStripButton4.PerformClick(), Answer("subcribe", Sub(d) CType(d, subcribe).Button2.PerformClick()))
+        Dialogs(Sub() f.addteamItem.PerformClick(), Input("新组"))
+        Check(Doc().SelectSingleNode("/dhrss/team[@tid='001']/title").InnerText = "新组" AndAlso f.TreeView1.Nodes.Count = 1, "a group added again as tid 001")
     End Sub
 
     Private Sub Rename()
