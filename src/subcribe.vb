@@ -3,7 +3,8 @@ Public Class subcribe
 
     ''' <summary>
     ''' Validates input, resolves the channel name, appends the subscription and closes the dialog.
-    ''' Yes on a prompt keeps the dialog open for re-entry, No closes it without saving.
+    ''' Yes on a prompt keeps the dialog open for re-entry, No closes it without saving; a title that
+    ''' can't be fetched keeps it open too.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim name1, url2 As String
@@ -48,7 +49,7 @@ Public Class subcribe
             name1 = namebox.Text
         Else
             name1 = gettitle(urlbox.Text)
-
+            If name1 Is Nothing Then Exit Sub
         End If
         url2 = urlbox.Text
         writeurl(name1, url2)

@@ -272,12 +272,19 @@ Module Tests
             Reply(DialogResult.Yes),
             Answer("subcribe", Sub(d)
                                    Dim s = CType(d, subcribe)
+                                   s.urlbox.Text = Path.Combine(feeds, "none.xml")
+                                   s.CheckBox1.Checked = True
+                                   s.Button1.PerformClick()
+                               End Sub),
+            Reply(DialogResult.OK),
+            Answer("subcribe", Sub(d)
+                                   Dim s = CType(d, subcribe)
                                    s.urlbox.Text = feedB
                                    s.CheckBox1.Checked = True
                                    s.ComboBox1.SelectedIndex = 1
                                    s.Button1.PerformClick()
                                End Sub))
-        Check(seen(1).EndsWith("|名称网址为空，请重新输入。"), "the empty fields named")
+        Check(seen(1).EndsWith("|名称网址为空，请重新输入。") AndAlso seen(3).StartsWith("出错了!|获取源标题失败"), "the empty fields named; the dialog kept open when the title can't be fetched")
         Dim added = Doc().SelectSingleNode("/dhrss/team[@tid='002']/source")
         Check(added IsNot Nothing AndAlso added.Attributes("sid").Value = "001" AndAlso added("name").InnerText = "乙频道" AndAlso added("url").InnerText = feedB, "the channel saved with its fetched title")
         Check(f.TreeView1.Nodes(1).Nodes(0).Text = "乙频道", "the tree reloaded")
