@@ -427,7 +427,7 @@ Public Class Form1
 
     Private Sub WebBrowser1_ProgressChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.WebBrowserProgressChangedEventArgs) Handles WebBrowser1.ProgressChanged
         ProgressBar1.Maximum = e.MaximumProgress
-        ProgressBar1.Value = e.CurrentProgress
+        ProgressBar1.Value = Math.Max(e.CurrentProgress, 0)
         ProgressBar1.Text = (e.CurrentProgress / e.MaximumProgress * 100).ToString + "%"
     End Sub
 

@@ -364,6 +364,8 @@ Module Tests
         f.forwardButton.PerformClick()
         Pump(Function() web.Url.AbsoluteUri = page2)
         Check(Not f.forwardButton.Enabled, "forward loads the page after")
+        Fire(web, "OnProgressChanged", New WebBrowserProgressChangedEventArgs(-1, 100))
+        Check(f.ProgressBar1.Value = 0, "a finished load's progress of -1 taken")
         File.WriteAllText(Path.Combine(feeds, "p2.html"), "<html><body>changed</body></html>")
         f.refreshButton.PerformClick()
         Pump(Function() web.Document IsNot Nothing AndAlso web.Document.Body.InnerHtml.Contains("changed"))
