@@ -330,6 +330,7 @@ Public Class Form1
         StatusLabel1.Text = WebBrowser1.StatusText
 
         ProgressBar1.Visible = False
+        RemoveHandler WebBrowser1.Document.MouseDown, AddressOf WebBrowser_mousedown
         AddHandler WebBrowser1.Document.MouseDown, AddressOf WebBrowser_mousedown
     End Sub
     '鼠标事件
