@@ -38,7 +38,7 @@ Partial Class Form1
         Me.关于RSSToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.addteamItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.addrsstem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.addrssItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator3 = New System.Windows.Forms.ToolStripSeparator()
         Me.delItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator4 = New System.Windows.Forms.ToolStripSeparator()
@@ -210,7 +210,7 @@ Partial Class Form1
         '
         'ContextMenuStrip1
         '
-        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.addteamItem, Me.addrsstem, Me.ToolStripSeparator3, Me.delItem, Me.ToolStripSeparator4, Me.renameItem, Me.刷新ToolStripMenuItem})
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.addteamItem, Me.addrssItem, Me.ToolStripSeparator3, Me.delItem, Me.ToolStripSeparator4, Me.renameItem, Me.刷新ToolStripMenuItem})
         Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
         Me.ContextMenuStrip1.RenderMode = System.Windows.Forms.ToolStripRenderMode.Professional
         Me.ContextMenuStrip1.Size = New System.Drawing.Size(137, 126)
@@ -222,12 +222,12 @@ Partial Class Form1
         Me.addteamItem.Size = New System.Drawing.Size(136, 22)
         Me.addteamItem.Text = "增加频道组"
         '
-        'addrsstem
+        'addrssItem
         '
-        Me.addrsstem.Image = CType(resources.GetObject("addrsstem.Image"), System.Drawing.Image)
-        Me.addrsstem.Name = "addrsstem"
-        Me.addrsstem.Size = New System.Drawing.Size(136, 22)
-        Me.addrsstem.Text = "增加RSS项"
+        Me.addrssItem.Image = CType(resources.GetObject("addrssItem.Image"), System.Drawing.Image)
+        Me.addrssItem.Name = "addrssItem"
+        Me.addrssItem.Size = New System.Drawing.Size(136, 22)
+        Me.addrssItem.Text = "增加RSS项"
         '
         'ToolStripSeparator3
         '
@@ -585,7 +585,7 @@ Partial Class Form1
     Friend WithEvents ToolStripButton2 As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripButton3 As System.Windows.Forms.ToolStripButton
     Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents addrsstem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents addrssItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents delItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripButton4 As System.Windows.Forms.ToolStripButton
     Friend WithEvents StatusLabel1 As System.Windows.Forms.ToolStripStatusLabel

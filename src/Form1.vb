@@ -509,7 +509,7 @@ Public Class Form1
         TreeView1.ExpandAll()
     End Sub
 
-    Private Sub addrsstem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles addrsstem.Click
+    Private Sub addrssItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles addrssItem.Click
         My.Forms.subcribe.ShowDialog()
         TreeView1.Nodes.Clear()
         readsource()

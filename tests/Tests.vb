@@ -288,7 +288,7 @@ Module Tests
         Dim added = Doc().SelectSingleNode("/dhrss/team[@tid='002']/source")
         Check(added IsNot Nothing AndAlso added.Attributes("sid").Value = "001" AndAlso added("name").InnerText = "乙频道" AndAlso added("url").InnerText = feedB, "the channel saved with its fetched title")
         Check(f.TreeView1.Nodes(1).Nodes(0).Text = "乙频道", "the tree reloaded")
-        Dialogs(Sub() f.addrsstem.PerformClick(),
+        Dialogs(Sub() f.addrssItem.PerformClick(),
             Answer("subcribe", Sub(d)
                                    Dim s = CType(d, subcribe)
                                    s.CheckBox1.Checked = False
