@@ -16,7 +16,7 @@ Public Class Form1
             Dim axweb As SHDocVw.WebBrowser = WebBrowser1.ActiveXInstance
             AddHandler axweb.NewWindow2, AddressOf newwindow2
             AddHandler axweb.WindowClosing, AddressOf windowclosing
-            AddHandler axweb.StatusTextChange, AddressOf statuestextchange
+            AddHandler axweb.StatusTextChange, AddressOf statustextchange
             AddHandler axweb.DownloadBegin, AddressOf DownloadBegin
             AddHandler axweb.DownloadComplete, AddressOf DownloadComplete
         Catch
@@ -115,7 +115,7 @@ Public Class Form1
         ppdisp = browser1.WebBrowser1.ActiveXInstance.Application
     End Sub
 
-    Private Sub statuestextchange(ByVal text As String)
+    Private Sub statustextchange(ByVal text As String)
         StatusLabel1.Text = text
     End Sub
     ' 此函数读取源信息
@@ -633,7 +633,7 @@ Public Class Form1
         closestate = 1
         Me.Close()
     End Sub
-    Private Sub tslbcolle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbcolle.Click
+    Private Sub tsbcolle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbcolle.Click
 
         My.Forms.collection.ShowDialog()
         My.Forms.collection.Activate()
