@@ -29,7 +29,7 @@ Public Class Form1
 
 
     Private _popmon As Boolean '是否弹出窗口
-    Private d As Date
+    Private lastmiddleclick As Date
     Private scll As Integer
     '定义win返回的值为整数。
     '设置窗体的置顶
@@ -167,8 +167,8 @@ Public Class Form1
         Dim nodelist As XmlNodeList
         Dim datexml As String
         Dim downloadform As New download
-        Dim isdownload As Boolean
-        isdownload = True
+        Dim hasstylesheet As Boolean
+        hasstylesheet = True
         downloadform.Show()
         Me.WebBrowser1.Document.Body.InnerHtml = Nothing
         Dim xmldoc As New Xml.XmlDocument
@@ -190,12 +190,12 @@ Public Class Form1
             xpinode = xmldoc.SelectSingleNode("//processing-instruction('xml-stylesheet')")
             xpistring = xpinode.ToString
         Catch
-            isdownload = False
+            hasstylesheet = False
         End Try
 
         Application.DoEvents()
         nodelist = xmldoc.SelectNodes("/rss/channel")
-        If isdownload = False AndAlso nodelist.Count > 0 Then
+        If hasstylesheet = False AndAlso nodelist.Count > 0 Then
             Me.WebBrowser1.Document.Write("<h2 align=center>" & System.Net.WebUtility.HtmlEncode(nodelist(0)("title").InnerText) & "</h2>")
         End If
         nodelist = xmldoc.SelectNodes("/rss/channel/item")
@@ -248,7 +248,7 @@ Public Class Form1
 
             listitem.SubItems.Add(datexml)
             listitem.SubItems.Add(llink)
-            If isdownload = False Then
+            If hasstylesheet = False Then
                 Me.WebBrowser1.Document.Write("<h3><a href=""" + System.Net.WebUtility.HtmlEncode(link) + """ target=_blank>" + System.Net.WebUtility.HtmlEncode(title) + "</a></h3>")
                 Me.WebBrowser1.Document.Write("<p>" + System.Net.WebUtility.HtmlEncode(datexml) + "</p>")
                 Me.WebBrowser1.Document.Write("<p>" + System.Net.WebUtility.HtmlEncode(description) + "</p>")
@@ -261,7 +261,7 @@ Public Class Form1
             listitem.Tag = llink
         Next
 
-        If isdownload = True Then
+        If hasstylesheet = True Then
             Me.WebBrowser1.Navigate(url)
         End If
         downloadform.Close()
@@ -336,20 +336,20 @@ Public Class Form1
     '鼠标事件
     Private Sub WebBrowser_mousedown(ByVal sender As Object, ByVal e As HtmlElementEventArgs)
         If e.MouseButtonsPressed = System.Windows.Forms.MouseButtons.Middle Then
-            Dim temptime As TimeSpan = Now.Subtract(d)
+            Dim temptime As TimeSpan = Now.Subtract(lastmiddleclick)
             If temptime > New TimeSpan(1) Then
                 Dim clickedElement As HtmlElement = WebBrowser1.Document.GetElementFromPoint(e.MousePosition)
                 If clickedElement.TagName = "A" Then
                     Dim browser1 As New browser()
                     browser1.Show()
                     browser1.WebBrowser1.Navigate(clickedElement.GetAttribute("href"))
-                    d = Now
+                    lastmiddleclick = Now
                     mouse_event()
                 ElseIf clickedElement.Parent.TagName = "A" Then
                     Dim browser1 As New browser()
                     browser1.Show()
                     browser1.WebBrowser1.Navigate(clickedElement.Parent.GetAttribute("href"))
-                    d = Now
+                    lastmiddleclick = Now
                     mouse_event()
                 End If
 
@@ -416,8 +416,8 @@ Public Class Form1
         ProgressBar1.Visible = True
 
         If e.Url.ToString.Contains("javascript:window.close()") Then
-            Dim ass = MsgBox("您在查看的网页正在试图关闭窗口。" & vbCr & "是否关闭此窗口", MsgBoxStyle.YesNo + MsgBoxStyle.Exclamation, "畅达新闻阅读器")
-            If ass = MsgBoxResult.Yes Then
+            Dim answer = MsgBox("您在查看的网页正在试图关闭窗口。" & vbCr & "是否关闭此窗口", MsgBoxStyle.YesNo + MsgBoxStyle.Exclamation, "畅达新闻阅读器")
+            If answer = MsgBoxResult.Yes Then
                 WebBrowser1.GoHome()
             Else
                 e.Cancel = True
@@ -444,11 +444,11 @@ Public Class Form1
             End If
         Next
 
-        Dim tagsd As String = clickedItem.Tag
-        If tagsd <> Nothing Then
+        Dim link As String = clickedItem.Tag
+        If link <> Nothing Then
             Dim browser1 As New browser
             browser1.Show()
-            browser1.WebBrowser1.Navigate(tagsd)
+            browser1.WebBrowser1.Navigate(link)
         End If
     End Sub
 
@@ -484,9 +484,9 @@ Public Class Form1
             Dim xmlnodelist As XmlNodeList
             xmlnodelist = xmldoc.SelectNodes("/dhrss")
             Dim nodecount As Integer = xmlnodelist.Count
-            Dim ffttid As String = "000"
-            If xmlnodelist(xmlnodelist.Count - 1).HasChildNodes Then ffttid = xmlnodelist(xmlnodelist.Count - 1).LastChild.Attributes("tid").Value
-            Dim s = ffttid.TrimStart("0"c)
+            Dim lasttid As String = "000"
+            If xmlnodelist(xmlnodelist.Count - 1).HasChildNodes Then lasttid = xmlnodelist(xmlnodelist.Count - 1).LastChild.Attributes("tid").Value
+            Dim s = lasttid.TrimStart("0"c)
 
             Dim tid1 As Integer = Val(s)
 
@@ -615,10 +615,10 @@ Public Class Form1
     End Sub
 
     Private Sub renameItem_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles renameItem.MouseDown
-        Dim label1 As String
-        label1 = InputBox("请输入修改后的标题:", "修改标题")
-        If label1 <> Nothing Then
-            Call relabel(Me.TreeView1.SelectedNode, label1)
+        Dim newtitle As String
+        newtitle = InputBox("请输入修改后的标题:", "修改标题")
+        If newtitle <> Nothing Then
+            Call relabel(Me.TreeView1.SelectedNode, newtitle)
             Me.TreeView1.Nodes.Clear()
             readsource()
             Me.TreeView1.ExpandAll()
@@ -669,8 +669,8 @@ Public Class Form1
     ''' 按节点更改文本
     ''' </summary>
     ''' <param name="treenode1">节点对象</param>
-    ''' <param name="label1">修改的文本</param>
-    Public Sub relabel(ByVal treenode1 As TreeNode, ByVal label1 As String)
+    ''' <param name="newtitle">修改的文本</param>
+    Public Sub relabel(ByVal treenode1 As TreeNode, ByVal newtitle As String)
         Dim xmldoc As New XmlDocument
         Dim i As Integer
         Dim ii As Integer
@@ -681,7 +681,7 @@ Public Class Form1
             xmlnodelist = xmldoc.SelectNodes("/dhrss/team")
             For i = 0 To xmlnodelist.Count - 1
                 If xmlnodelist(i).Attributes("tid").Value = treenode1.Tag Then
-                    xmlnodelist(i).FirstChild.InnerText = label1
+                    xmlnodelist(i).FirstChild.InnerText = newtitle
                 End If
             Next
         Else
@@ -693,7 +693,7 @@ Public Class Form1
                     listnode = xmlnodelist(i).SelectNodes("source")
                     For ii = 0 To listnode.Count - 1
                         If listnode(ii).Attributes("sid").Value = treenode1.Tag Then
-                            listnode(ii).FirstChild.InnerText = label1
+                            listnode(ii).FirstChild.InnerText = newtitle
 
                         End If
                     Next

@@ -65,15 +65,15 @@ Public Class subcribe
     ''' InnerText throws and the catch shows the message.
     ''' </summary>
     Private Function gettitle(ByVal url1 As String)
-        Dim xmlld As XmlDocument
+        Dim xmldoc As XmlDocument
         Dim n As XmlNode
         Dim title As String
         Try
-            xmlld = New XmlDocument()
+            xmldoc = New XmlDocument()
             ' With no resolver, external DTDs and entities referenced by the feed are not fetched.
-            xmlld.XmlResolver = Nothing
-            xmlld.Load(url1)
-            n = xmlld.SelectSingleNode("/rss/channel/title")
+            xmldoc.XmlResolver = Nothing
+            xmldoc.Load(url1)
+            n = xmldoc.SelectSingleNode("/rss/channel/title")
             title = n.InnerText
         Catch
             MsgBox("获取源标题失败，请自主输入", MsgBoxStyle.Critical, "出错了!")
