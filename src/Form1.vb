@@ -30,7 +30,6 @@ Public Class Form1
 
     Private _popmon As Boolean '是否弹出窗口
     Private lastmiddleclick As Date
-    Private scll As Integer
     '定义win返回的值为整数。
     '设置窗体的置顶
     Public Const SWP_NOMOVE = &H2
@@ -163,7 +162,6 @@ Public Class Form1
         Me.Enabled = False
         Dim description, link As String
         Dim i As Integer
-        Dim pubDate1 As String
         Dim nodelist As XmlNodeList
         Dim datexml As String
         Dim downloadform As New download
@@ -204,10 +202,9 @@ Public Class Form1
         For i = 0 To nodelist.Count - 1
             Dim title As String = If(nodelist(i)("title")?.InnerText, "")
             Dim pubdate As String = If(nodelist(i)("pubDate")?.InnerText, "")
-            Dim llink As String = If(nodelist(i)("link")?.InnerText, "")
+            link = If(nodelist(i)("link")?.InnerText, "")
 
             description = If(nodelist(i)("description")?.InnerText, "")
-            link = llink
             If pubdate.Contains("+") Then
                 pubdate = pubdate.Remove(pubdate.LastIndexOf("+"))
             End If
@@ -236,9 +233,7 @@ Public Class Form1
                     Case 0
                         weekday = "日"
                 End Select
-                Dim dtime As TimeSpan = pubdatetime.TimeOfDay
-                Dim dtime2 As String = dtime.ToString
-                datexml = yyear.ToString & "年" & mmonth.ToString & "月" & dday.ToString & "日" + "星期" + weekday + dtime2
+                datexml = yyear.ToString & "年" & mmonth.ToString & "月" & dday.ToString & "日" + "星期" + weekday + pubdatetime.TimeOfDay.ToString
 
                 Application.DoEvents()
             Catch ex As Exception
@@ -247,7 +242,7 @@ Public Class Form1
             Dim listitem = ListView1.Items.Add(title)
 
             listitem.SubItems.Add(datexml)
-            listitem.SubItems.Add(llink)
+            listitem.SubItems.Add(link)
             If hasstylesheet = False Then
                 Me.WebBrowser1.Document.Write("<h3><a href=""" + System.Net.WebUtility.HtmlEncode(link) + """ target=_blank>" + System.Net.WebUtility.HtmlEncode(title) + "</a></h3>")
                 Me.WebBrowser1.Document.Write("<p>" + System.Net.WebUtility.HtmlEncode(datexml) + "</p>")
@@ -258,7 +253,7 @@ Public Class Form1
             If description.Length > 200 Then
                 description = description.Remove(200)
             End If
-            listitem.Tag = llink
+            listitem.Tag = link
         Next
 
         If hasstylesheet = True Then
@@ -486,9 +481,7 @@ Public Class Form1
             Dim nodecount As Integer = xmlnodelist.Count
             Dim lasttid As String = "000"
             If xmlnodelist(xmlnodelist.Count - 1).HasChildNodes Then lasttid = xmlnodelist(xmlnodelist.Count - 1).LastChild.Attributes("tid").Value
-            Dim s = lasttid.TrimStart("0"c)
-
-            Dim tid1 As Integer = Val(s)
+            Dim tid1 As Integer = Val(lasttid.TrimStart("0"c))
 
             Dim tid2 As String
             If (tid1 + 1).ToString.Length >= 3 Then
@@ -521,7 +514,6 @@ Public Class Form1
         If ifdel = MsgBoxResult.Yes Then
             Dim xmldoc As New XmlDocument
             Dim treenode As TreeNode = TreeView1.SelectedNode
-            Dim label As String = treenode.Text
             Dim i As Integer
 
             If treenode.Level = 1 Then

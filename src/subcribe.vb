@@ -7,7 +7,7 @@ Public Class subcribe
     ''' can't be fetched keeps it open too.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim name1, url2 As String
+        Dim name1 As String
         Dim result, result2 As MsgBoxResult
         If CheckBox1.Checked Then
             If urlbox.Text = "" Then
@@ -51,8 +51,7 @@ Public Class subcribe
             name1 = gettitle(urlbox.Text)
             If name1 Is Nothing Then Exit Sub
         End If
-        url2 = urlbox.Text
-        writeurl(name1, url2)
+        writeurl(name1, urlbox.Text)
         Me.Close()
     End Sub
 
@@ -105,7 +104,7 @@ Public Class subcribe
                     lastsid = nodes(i).LastChild.Attributes("sid").Value
                     lastsid2 = CType(lastsid.TrimStart("0"c), Integer)
                 Else
-                    lastsid2 = CType("000", Integer)
+                    lastsid2 = 0
                 End If
 
                 ' The sid is padded to three digits: last "007" gives "008", "099" gives "100",
